@@ -1,0 +1,3 @@
+Public Class RenameTaxonomy
+
+End Class
