@@ -53,6 +53,7 @@ Public Class Form1
     Private ImageExists As Boolean
     Private FullSize As Boolean                 'Is the given image displayed at full size?
     Private SelectedLine As Integer             'Selected line in the Results richtextbox1
+    Private SelStart As Integer = -1, SelLength As Integer  'Selection last handled in the Results richtextbox1
     Private Bmap As New Bitmap(300, 300)        'Bitmap for storing the current image
     Private DragMouse As Boolean = False        'Left mouse button is down and dragging the mouse
     ''' <summary>
@@ -212,6 +213,7 @@ Public Class Form1
                 'Reset the taxonomy data
                 ResetSpecies()
                 ResetQuestions()
+                Array.Clear(Matrix, 0, Matrix.Length)
 
                 'Extract the taxonomy name
                 Taxonomy = lineoftext.Substring(lineoftext.IndexOf(":") + 1)
@@ -721,6 +723,7 @@ Public Class Form1
             streamreader.Close()
         Catch ex As IO.IOException
             RichTextBox2.Text = "No description is available"
+            RichTextBox2.Invalidate()       'Mono does not repaint the box for this change by itself
         End Try
     End Sub
 
@@ -730,7 +733,7 @@ Public Class Form1
         If IO.File.Exists(text) Then
             Try
                 'Load the image and set its display resolution
-                Bmap = Image.FromFile(text)
+                Bmap = Image.FromFile(text.Replace("\", IO.Path.DirectorySeparatorChar))
                 SetResolution()
                 ImageExists = True
             Catch ex As IO.IOException
@@ -826,6 +829,10 @@ Public Class Form1
     Private Sub RichTextBox1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.SelectionChanged
         Dim text As String
         With RichTextBox1
+            ' Mono raises SelectionChanged on every .Select, even when the selection stays the same.
+            ' As on Windows, only a change of selection is handled.
+            If .SelectionStart = SelStart And .SelectionLength = SelLength Then Exit Sub
+            SelStart = .SelectionStart : SelLength = .SelectionLength
             'Get the selected line
             Try
                 SelectedLine = .GetLineFromCharIndex(.SelectionStart)
