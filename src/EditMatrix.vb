@@ -16,9 +16,11 @@ Public Class EditMatrix
     Private Cwidth As Integer = 144
 
     Private Sub EditMatrix_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Checked starts False, so this raises CheckedChanged, which fills the combo boxes before
-        ' the first paint.
+        ' Load runs each time the window opens. Checked starts False, so the first time this raises
+        ' CheckedChanged; the combo boxes are filled here too, so that later openings list the
+        ' current questions and species.
         RadioButton1.Checked = True
+        PopulateComboBoxes()
         SetScrollBar()
     End Sub
 
@@ -327,9 +329,15 @@ Public Class EditMatrix
         PictureBox1.Invalidate()
     End Sub
 
+    ''' <summary>
+    ''' One notch of the wheel (a Delta of 120) scrolls three rows, kept within the values that
+    ''' the scroll bar itself can reach.
+    ''' </summary>
     Private Sub EditMatrix_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
+        VScrollBar1.Value = Math.Max(0, Math.Min(VScrollBar1.Maximum - VScrollBar1.LargeChange + 1, VScrollBar1.Value - (e.Delta \ 40) * Lheight))
     End Sub
 
     Private Sub PictureBox1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseWheel
+        EditMatrix_MouseWheel(sender, e)
     End Sub
 End Class

@@ -453,11 +453,14 @@ Public Class Form1
             Case Else
                 Label3.Text = "There are" & Str(N) & " species which match your search criteria."
         End Select
+        Dim list As String = ""
         For i As Integer = 1 To NSs
             ' The three leading spaces are assumed by the selection code, which skips them when
             ' highlighting and trims them to get the name.
-            If (Species(i).Valid And 1) Then RichTextBox1.Text &= "   " & Species(i).Text & vbCrLf
+            If (Species(i).Valid And 1) Then list &= "   " & Species(i).Text & vbCrLf
         Next i
+        ' The list is set at once: Mono's RichTextBox fails to paint a longer list grown line by line.
+        RichTextBox1.Text = list
         'Reset image index
         ImageIndex = 1
         FullSize = False
