@@ -1,0 +1,85 @@
+Public Class TaxonomyFileTests
+    <Fact>
+    Public Sub SaveWritesWhatWasSetInTheFileFormat()
+        Run(Sub()
+                Load(WriteTaxonomy("TAXONOMY:Birds"))
+                Main.UpdateQuestion(1, "Does it fly?", "y", "n", "", "")
+                Main.UpdateQuestion(2, "Colour?", "Red", "Green", "Blue", "")
+                Main.SetNQs()
+                Main.Species(1).Text = "Robin" : Main.Matrix(1, 1) = 2 : Main.Matrix(2, 1) = 10
+                Main.Species(2).Text = "Kiwi" : Main.Matrix(1, 2) = 4
+                Main.SetNSs()
+                Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
+                AnswerFile(path)
+                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Assert.Equal({"TAXONOMY:Birds", "", "Q:Does it fly?" & vbTab & "Yes" & vbTab & "No",
+                              "Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue", "",
+                              "S:Robin" & vbTab & "1:1" & vbTab & "2:13", "S:Kiwi" & vbTab & "1:2"}, IO.File.ReadAllLines(path))
+                Assert.False(Main.modified)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASavedFileReadsBackAsTheSameTaxonomy()
+        Run(Sub()
+                Load(WriteTaxonomy())
+                Dim first As String = IO.Path.Combine(NewFolder(), "First.txt")
+                AnswerFile(first)
+                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Assert.Equal(Animals, IO.File.ReadAllText(first))
+                Load(first)
+                Dim second As String = IO.Path.Combine(NewFolder(), "Second.txt")
+                AnswerFile(second)
+                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Assert.Equal(Animals, IO.File.ReadAllText(second))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SplitLineTakesARunOfTabsAsOneDelimiter()
+        Run(Sub()
+                Dim text As String = "Q:Colour?" & vbTab & vbTab & vbTab & "Red" & vbTab & "Blue", field As String = ""
+                Main.SplitLine(text, field)
+                Assert.Equal("Q:Colour?", field)
+                Assert.Equal("Red" & vbTab & "Blue", text)
+                Main.SplitLine(text, field)
+                Main.SplitLine(text, field)
+                Assert.Equal("Blue", field)
+                Assert.Equal("", text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExtractByteDropsAnswersAboveTheQuestionsAnswers()
+        Run(Sub()
+                Load(WriteTaxonomy())
+                Assert.Equal(2 + 4, Main.ExtractByte(1, "1:1230"))
+                Assert.Equal(2 + 8, Main.ExtractByte(2, "2:13"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AFileWithoutTheHeaderIsRefused()
+        Run(Sub()
+                Load(WriteTaxonomy())
+                Dim message As String = Nothing
+                AnswerMessage("OK", Sub(m) message = m)
+                Load(WriteTaxonomy("Q:Does it fly?" & vbTab & "Yes" & vbTab & "No"))
+                Assert.Equal("This does not appear to be a valid taxonomy file.", message)
+                Assert.Equal("Animals", Main.Label5.Text)
+                Assert.Equal("Bat,Dog,Bee,Fish", Listed())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASecondLoadKeepsNoAnswerOfTheFirst()
+        Run(Sub()
+                Load(WriteTaxonomy())
+                Load(WriteTaxonomy("TAXONOMY:Second" & vbLf & "Q:Does it fly?" & vbTab & "Yes" & vbTab & "No" & vbLf &
+                                   "S:Bat" & vbLf & "S:Dog" & vbTab & "1:2" & vbLf & "S:Bee" & vbTab & "1:1"))
+                Assert.Equal("Scope:67 %", Main.Label6.Text)
+                Main.Button1.PerformClick()
+                Assert.Equal("Bat,Bee", Listed())
+            End Sub)
+    End Sub
+End Class
