@@ -23,7 +23,7 @@ Public Class EditQuestion
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim Q As Integer = Form1.GetQnumber(ComboBox1.Text)
         'A blank text removes the question
-        If Q > 0 Then
+        If ComboBox1.Text <> "" Then
             If Not Form1.UpdateQuestion(Q, TextBox1.Text, TextBox2.Text, TextBox3.Text, TextBox4.Text, TextBox5.Text) Then
                 MsgBox("A question needs at least two answers.")
                 Exit Sub

@@ -15,7 +15,7 @@ Public Class EditSpecie
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim S As Integer = Form1.GetSnumber(ComboBox1.Text)
         'Rename the species, or remove it with a blank name
-        If S > 0 Then
+        If ComboBox1.Text <> "" Then
             With Form1
                 .Species(S).Text = TextBox1.Text
                 If TextBox1.Text = "" Then .Species(S).Valid = 0
