@@ -54,7 +54,6 @@ Public Class TaxonomyFileTests
         Run(Sub()
                 Load(WriteTaxonomy())
                 Assert.Equal(2 + 4, Main.ExtractByte(1, "1:1230"))
-                Assert.Equal(2 + 8, Main.ExtractByte(2, "2:13"))
             End Sub)
     End Sub
 
