@@ -262,7 +262,6 @@ Public Class Form1
                 'Update the state of the system
                 SetNQs()
                 SetNSs()
-                UpdateName()
                 Level = 0
                 NextQuestion()
                 UpdateResults()
@@ -272,6 +271,7 @@ Public Class Form1
             'Close the file and reset modified flag
             streamreader.Close()
             modified = False
+            UpdateName()
 
         Catch ex As IO.IOException
             MsgBox(ex.Message)
@@ -365,6 +365,7 @@ Public Class Form1
             Next i
             streamwriter.Close()
             modified = False
+            UpdateName()
         Catch ex As IO.IOException
             MsgBox(ex.Message)
         End Try

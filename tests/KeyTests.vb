@@ -6,6 +6,7 @@ Public Class KeyTests
     <Fact>
     Public Sub LoadShowsTheBestFirstQuestionAndEverySpecies()
         Run(Sub()
+                Main.modified = True
                 Load(WriteTaxonomy())
                 Assert.Equal("Animals", Main.Label5.Text)
                 Assert.Equal("Does it fly?", Main.TextBox1.Text)

@@ -7,8 +7,13 @@ Public Class TaxonomyFileTests
                 Main.UpdateQuestion(2, "Colour?", "Red", "Green", "Blue", "")
                 Main.SetNQs()
                 Main.Species(1).Text = "Robin" : Main.Matrix(1, 1) = 2 : Main.Matrix(2, 1) = 10
-                Main.Species(2).Text = "Kiwi" : Main.Matrix(1, 2) = 4
-                Main.SetNSs()
+                Answer("AddSpecie", Sub(f)
+                                        Forms.AddSpecie.TextBox1.Text = "Kiwi"
+                                        Press(f, "OK")
+                                    End Sub)
+                Main.AddSpecieToolStripMenuItem.PerformClick()
+                Main.Matrix(1, 2) = 4
+                Assert.Equal("Birds (modified)", Main.Label5.Text)
                 Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
                 AnswerFile(path)
                 Main.SaveTaxonomyToolStripMenuItem.PerformClick()
@@ -16,6 +21,7 @@ Public Class TaxonomyFileTests
                               "Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue", "",
                               "S:Robin" & vbTab & "1:1" & vbTab & "2:13", "S:Kiwi" & vbTab & "1:2"}, IO.File.ReadAllLines(path))
                 Assert.False(Main.modified)
+                Assert.Equal("Birds", Main.Label5.Text)
             End Sub)
     End Sub
 
