@@ -115,6 +115,12 @@ Public Class Form1
         If modified Then
             If MsgBox("This database has been modified. Click 'OK' to exit without saving your changes.", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then Exit Sub
         End If
+        ' Under Mono a message box leaves its form undisposed and owned by the window that showed
+        ' it. Finalized at End, after GDI+ has shut down, it throws as it leaves its owner, so it
+        ' is disposed first.
+        For Each owner As Form In {Me, AddQuestion, AddSpecie, EditQuestion}
+            For Each box As Form In owner.OwnedForms : box.Dispose() : Next
+        Next
         End
     End Sub
 
