@@ -807,7 +807,10 @@ Public Class Form1
                 ' Full size draws around BMx, BMy as the centre, so dragging moves the centre
                 ' point.
                 e.Graphics.DrawImage(Bmap, BMx - (Bmap.Width \ 2), BMy - (Bmap.Height \ 2))
-            Else : e.Graphics.DrawImage(Bmap, BMx, BMy)
+            Else
+                ' Mono's libgdiplus draws an image at its pixel size whatever its resolution, so the
+                ' size that SetResolution gives it is passed on.
+                e.Graphics.DrawImage(Bmap, BMx, BMy, Bmap.Width * e.Graphics.DpiX / Bmap.HorizontalResolution, Bmap.Height * e.Graphics.DpiY / Bmap.VerticalResolution)
             End If
         End If
     End Sub

@@ -143,6 +143,7 @@ Public Class KeyTests
                 ' Image 2 is 400 x 100: fitted it is 300 x 75 from y 113, at full size 400 x 100 from y 100.
                 Assert.False(Dark(105))
                 Assert.True(Dark(120))
+                Assert.False(Dark(200))
                 Main.Button11.PerformClick()
                 Assert.True(Dark(105))
                 Assert.False(Dark(250))
