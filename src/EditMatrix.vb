@@ -337,6 +337,15 @@ Public Class EditMatrix
         VScrollBar1.Value = Math.Max(0, Math.Min(VScrollBar1.Maximum - VScrollBar1.LargeChange + 1, VScrollBar1.Value - (e.Delta \ 40) * Lheight))
     End Sub
 
+    ''' <summary>
+    ''' Under Mono the wheel goes to the focused control, and a focused combo box would change its
+    ''' entry as well. With the pointer on the grid, the scroll bar takes the focus instead, and
+    ''' the wheel only scrolls.
+    ''' </summary>
+    Private Sub PictureBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
+        VScrollBar1.Focus()
+    End Sub
+
     Private Sub PictureBox1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseWheel
         EditMatrix_MouseWheel(sender, e)
     End Sub

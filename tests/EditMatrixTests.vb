@@ -43,18 +43,20 @@ Public Class EditMatrixTests
     End Sub
 
     <Fact>
-    Public Sub TheWheelScrollsTheGridWithinItsRange()
+    Public Sub TheWheelOnTheGridScrollsItWithinItsRangeAndKeepsTheEntryShown()
         Run(Sub()
-                Load(WriteTaxonomy("TAXONOMY:Long" & vbLf & String.Concat(Enumerable.Range(1, 40).Select(Function(q) "Q:Question " & q & vbTab & "Yes" & vbTab & "No" & vbLf)) & "S:Bat"))
+                Load(WriteTaxonomy("TAXONOMY:Long" & vbLf & String.Concat(Enumerable.Range(1, 40).Select(Function(q) "Q:Question " & q & vbTab & "Yes" & vbTab & "No" & vbLf)) & "S:Bat" & vbLf & "S:Dog"))
                 Edit(Sub(editor)
                          Dim last As Integer = editor.VScrollBar1.Maximum - editor.VScrollBar1.LargeChange + 1
-                         Mouse(editor, "OnMouseWheel", MouseButtons.None, 0, 0, -120)
+                         Mouse(editor.PictureBox1, "OnMouseEnter", MouseButtons.None, 0, 0)
+                         Wheel(editor, -120)
                          Assert.Equal(60, editor.VScrollBar1.Value)
+                         Assert.Equal("Bat", editor.ComboBox1.Text)
                          For i As Integer = 1 To 20
-                             Mouse(editor.PictureBox1, "OnMouseWheel", MouseButtons.None, 0, 0, -120)
+                             Wheel(editor, -120)
                          Next
                          Assert.Equal(last, editor.VScrollBar1.Value)
-                         Mouse(editor, "OnMouseWheel", MouseButtons.None, 0, 0, 120)
+                         Wheel(editor, 120)
                          Assert.Equal(last - 60, editor.VScrollBar1.Value)
                      End Sub)
             End Sub)

@@ -110,7 +110,13 @@ Module UI
     End Function
 
     ''' <summary>Raises a mouse event on a control as the pointer would, e.g. "OnMouseDown".</summary>
-    Public Sub Mouse(ByVal target As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer, Optional ByVal delta As Integer = 0)
-        GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New MouseEventArgs(button, 1, x, y, delta)})
+    Public Sub Mouse(ByVal target As Control, ByVal handler As String, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New MouseEventArgs(button, 1, x, y, 0)})
+    End Sub
+
+    ''' <summary>Turns the wheel as Mono does: the focused control takes it and passes it on to the window.</summary>
+    Public Sub Wheel(ByVal window As Form, ByVal delta As Integer)
+        Dim focused As Control = If(window.ActiveControl, window)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(focused, {Message.Create(focused.Handle, &H20A, New IntPtr(delta << 16), IntPtr.Zero)})
     End Sub
 End Module
