@@ -69,11 +69,7 @@ Public Class EditMatrixTests
                 Edit(Sub(editor) Assert.Equal(4, editor.ComboBox1.Items.Count))
                 Main.UpdateQuestion(4, "Does it bark?", "Yes", "No", "", "")
                 Main.SetNQs()
-                Answer("AddSpecie", Sub(f)
-                                        Forms.AddSpecie.TextBox1.Text = "Owl"
-                                        Press(f, "OK")
-                                    End Sub)
-                Main.AddSpecieToolStripMenuItem.PerformClick()
+                AddSpecies("Owl")
                 Edit(Sub(editor)
                          Assert.Contains("Owl", editor.ComboBox1.Items.Cast(Of String)())
                          Grid(editor, MouseButtons.Left, 1, 4)

@@ -67,11 +67,7 @@ Public Class EditWindowTests
         Run(Sub()
                 Load(WriteTaxonomy())
                 Main.Matrix(1, 5) = 2
-                Answer("AddSpecie", Sub(f)
-                                        Forms.AddSpecie.TextBox1.Text = "Owl"
-                                        Press(f, "OK")
-                                    End Sub)
-                Main.AddSpecieToolStripMenuItem.PerformClick()
+                AddSpecies("Owl")
                 Assert.Equal("Bat,Dog,Bee,Fish,Owl", Listed())
                 Assert.Equal(0, Main.Matrix(1, 5))
                 Assert.Equal("Animals (modified)", Main.Label5.Text)

@@ -37,6 +37,15 @@ Module Fixture
         Main.LoadNewTaxonomyToolStripMenuItem.PerformClick()
     End Sub
 
+    ''' <summary>Adds a species through Edit database > Add Species.</summary>
+    Public Sub AddSpecies(ByVal name As String)
+        Answer("AddSpecie", Sub(f)
+                                Forms.AddSpecie.TextBox1.Text = name
+                                Press(f, "OK")
+                            End Sub)
+        Main.AddSpecieToolStripMenuItem.PerformClick()
+    End Sub
+
     Public Function Listed() As String
         Return Main.RichTextBox1.Text.Replace(vbCr, "").Replace("   ", "").TrimEnd().Replace(vbLf, ",")
     End Function

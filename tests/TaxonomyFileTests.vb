@@ -7,11 +7,7 @@ Public Class TaxonomyFileTests
                 Main.UpdateQuestion(2, "Colour?", "Red", "Green", "Blue", "")
                 Main.SetNQs()
                 Main.Species(1).Text = "Robin" : Main.Matrix(1, 1) = 2 : Main.Matrix(2, 1) = 10
-                Answer("AddSpecie", Sub(f)
-                                        Forms.AddSpecie.TextBox1.Text = "Kiwi"
-                                        Press(f, "OK")
-                                    End Sub)
-                Main.AddSpecieToolStripMenuItem.PerformClick()
+                AddSpecies("Kiwi")
                 Main.Matrix(1, 2) = 4
                 Assert.Equal("Birds (modified)", Main.Label5.Text)
                 Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
