@@ -126,6 +126,7 @@ Public Class EditMatrix
                 Form1.Matrix(Qnum1, J) = Form1.Matrix(Qnum2, J)
             Next
         End If
+        Form1.modified = True
         PictureBox1.Invalidate()
     End Sub
 
@@ -237,7 +238,7 @@ Public Class EditMatrix
                     End If
                 End If
                 PictureBox1.Invalidate()
-                .modified = True
+                If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Right Then .modified = True
             End If
         End With
     End Sub
@@ -306,6 +307,7 @@ Public Class EditMatrix
             ' Closes the bottom of the last row.
             e.Graphics.DrawLine(Pens.Blue, 0, YPos, PictureBox1.Width, YPos)
         End With
+        F.Dispose()
     End Sub
 
     Private Sub VScrollBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged

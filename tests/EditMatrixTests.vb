@@ -39,6 +39,7 @@ Public Class EditMatrixTests
                          editor.Button4.PerformClick()
                      End Sub)
                 Assert.Equal({4, 0, 4}, {Main.Matrix(1, 1), Main.Matrix(2, 1), Main.Matrix(3, 1)})
+                Assert.Equal("Animals (modified)", Main.Label5.Text)
             End Sub)
     End Sub
 
