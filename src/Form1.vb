@@ -215,7 +215,7 @@ Public Class Form1
             Dim lineindex As Integer = 0, qindex As Integer = 0
 
             'Read remainder of file if it has correct field names
-            If lineoftext.StartsWith("TAXONOMY:") Then
+            If lineoftext IsNot Nothing AndAlso lineoftext.StartsWith("TAXONOMY:") Then
                 'Reset the taxonomy data
                 ResetSpecies()
                 ResetQuestions()
@@ -244,7 +244,7 @@ Public Class Form1
                             ' Only the first four response fields are stored in Responses.
                             If Rnumber < 5 Then Questions(qindex).Responses(Rnumber) = filedname
                         End While
-                        Questions(qindex).NResponses = Rnumber
+                        Questions(qindex).NResponses = Math.Min(Rnumber, 4)
                         Questions(qindex).Valid = 1
                     ElseIf filedname.StartsWith("S:") Then
                         lineindex += 1
@@ -271,16 +271,17 @@ Public Class Form1
                 Level = 0
                 NextQuestion()
                 UpdateResults()
+                'Reset modified flag
+                modified = False
+                UpdateName()
             Else : MsgBox("This does not appear to be a valid taxonomy file.")
             End If
 
-            'Close the file and reset modified flag
-            streamreader.Close()
-            modified = False
-            UpdateName()
-
         Catch ex As IO.IOException
             MsgBox(ex.Message)
+        Finally
+            'Close the file
+            streamreader.Close()
         End Try
     End Sub
 

@@ -63,12 +63,28 @@ Public Class TaxonomyFileTests
     Public Sub AFileWithoutTheHeaderIsRefused()
         Run(Sub()
                 Load(WriteTaxonomy())
+                AddSpecies("Owl")
                 Dim message As String = Nothing
                 AnswerMessage("OK", Sub(m) message = m)
                 Load(WriteTaxonomy("Q:Does it fly?" & vbTab & "Yes" & vbTab & "No"))
                 Assert.Equal("This does not appear to be a valid taxonomy file.", message)
-                Assert.Equal("Animals", Main.Label5.Text)
-                Assert.Equal("Bat,Dog,Bee,Fish", Listed())
+                Assert.Equal("Animals (modified)", Main.Label5.Text)
+                Assert.Equal("Bat,Dog,Bee,Fish,Owl", Listed())
+                message = Nothing
+                AnswerMessage("OK", Sub(m) message = m)
+                Load(WriteTaxonomy(""))
+                Assert.Equal("This does not appear to be a valid taxonomy file.", message)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AQuestionKeepsItsFirstFourAnswers()
+        Run(Sub()
+                Load(WriteTaxonomy("TAXONOMY:Colours" & vbLf & "Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue" & vbTab & "Brown" & vbTab & "Black" & vbLf & "S:Bat" & vbTab & "1:45"))
+                Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
+                AnswerFile(path)
+                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Assert.Equal({"Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue" & vbTab & "Brown", "", "S:Bat" & vbTab & "1:4"}, IO.File.ReadAllLines(path).Skip(2))
             End Sub)
     End Sub
 
