@@ -468,7 +468,8 @@ Public Class Form1
             If (Species(i).Valid And 1) Then list &= "   " & Species(i).Text & vbCrLf
         Next i
         ' The list is set at once: Mono's RichTextBox fails to paint a longer list grown line by line.
-        RichTextBox1.Text = list
+        ' No line break follows the last species, so a click below the list lands on a species line.
+        RichTextBox1.Text = list.TrimEnd()
         'Reset image index
         ImageIndex = 1
         FullSize = False
@@ -730,9 +731,10 @@ Public Class Form1
         Try
             Dim filestream As New System.IO.FileStream(Pathname & text & "\Description.rtf", IO.FileMode.Open, IO.FileAccess.Read)
             Dim streamreader As New System.IO.StreamReader(filestream)
-            RichTextBox2.Rtf = streamreader.ReadToEnd
+            Dim description As String = streamreader.ReadToEnd
             streamreader.Close()
-        Catch ex As IO.IOException
+            RichTextBox2.Rtf = description
+        Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is ArgumentException
             RichTextBox2.Text = "No description is available"
             RichTextBox2.Invalidate()       'Mono does not repaint the box for this change by itself
         End Try
@@ -747,7 +749,7 @@ Public Class Form1
                 Bmap = Image.FromFile(text.Replace("\", IO.Path.DirectorySeparatorChar))
                 SetResolution()
                 ImageExists = True
-            Catch ex As IO.IOException
+            Catch ex As Exception When TypeOf ex Is IO.IOException OrElse TypeOf ex Is OutOfMemoryException
                 ImageExists = False
             End Try
         Else
@@ -767,6 +769,7 @@ Public Class Form1
                 'Put the picture at the centre of the box
                 BMx = 150
                 BMy = 150
+                .Dispose()
             End With
         Else
             Dim ps As Integer
@@ -819,6 +822,7 @@ Public Class Form1
     Private Sub RichTextBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox1.MouseClick
         Dim text As String
         With RichTextBox1
+            If .Lines.Length = 0 Then Exit Sub
             'Get the line under the mouse position
             SelectedLine = .GetLineFromCharIndex(.GetCharIndexFromPosition(e.Location))
             SelectedSpecies = RichTextBox1.Lines(SelectedLine).Trim(" "c)

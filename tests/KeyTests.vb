@@ -118,6 +118,12 @@ Public Class KeyTests
                 Assert.Equal("No description is available", Main.RichTextBox2.Text)
                 Choose(0)
                 Assert.Equal("Bat: a flying mammal.", Main.RichTextBox2.Text.Trim())
+                Mouse(Main.RichTextBox1, "OnMouseClick", MouseButtons.Left, 50, Main.RichTextBox1.Height - 10)
+                Assert.Equal("Fish", Main.RichTextBox1.SelectedText)
+                Load(WriteTaxonomy("TAXONOMY:T" & vbLf & "Q:Size?" & vbTab & "Small" & vbTab & "Big" & vbTab & "Huge" & vbLf & "S:Bat" & vbTab & "1:1" & vbLf & "S:Dog" & vbTab & "1:2"))
+                Main.Button3.PerformClick()
+                Mouse(Main.RichTextBox1, "OnMouseClick", MouseButtons.Left, 50, 10)
+                Assert.Equal("", Main.RichTextBox1.Text)
             End Sub)
     End Sub
 
@@ -132,7 +138,8 @@ Public Class KeyTests
     <Fact>
     Public Sub ImagesStepFitGoFullSizeAndDrag()
         Run(Sub()
-                Load(WriteTaxonomy())
+                Dim file As String = WriteTaxonomy()
+                Load(file)
                 Main.RadioButton2.Checked = True
                 Choose(0)
                 Assert.False(Main.Button9.Enabled)
@@ -155,6 +162,10 @@ Public Class KeyTests
                 Assert.True(Dark(120))
                 Main.Button9.PerformClick()
                 Assert.False(Main.Button9.Enabled)
+                IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetDirectoryName(file), "Bat", "Image (3).jpg"), "Not a picture")
+                Main.Button10.PerformClick()
+                Main.Button10.PerformClick()
+                Assert.False(Dark(120))
             End Sub)
     End Sub
 End Class
