@@ -37,6 +37,11 @@ Module Fixture
         Main.LoadNewTaxonomyToolStripMenuItem.PerformClick()
     End Sub
 
+    Public Sub Save(ByVal path As String)
+        AnswerFile(path)
+        Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+    End Sub
+
     ''' <summary>Adds a species through Edit database > Add Species.</summary>
     Public Sub AddSpecies(ByVal name As String)
         Answer("AddSpecie", Sub(f)

@@ -11,8 +11,7 @@ Public Class TaxonomyFileTests
                 Main.Matrix(1, 2) = 4
                 Assert.Equal("Birds (modified)", Main.Label5.Text)
                 Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
-                AnswerFile(path)
-                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Save(path)
                 Assert.Equal({"TAXONOMY:Birds", "", "Q:Does it fly?" & vbTab & "Yes" & vbTab & "No",
                               "Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue", "",
                               "S:Robin" & vbTab & "1:1" & vbTab & "2:13", "S:Kiwi" & vbTab & "1:2"}, IO.File.ReadAllLines(path))
@@ -26,13 +25,11 @@ Public Class TaxonomyFileTests
         Run(Sub()
                 Load(WriteTaxonomy())
                 Dim first As String = IO.Path.Combine(NewFolder(), "First.txt")
-                AnswerFile(first)
-                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Save(first)
                 Assert.Equal(Animals, IO.File.ReadAllText(first))
                 Load(first)
                 Dim second As String = IO.Path.Combine(NewFolder(), "Second.txt")
-                AnswerFile(second)
-                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Save(second)
                 Assert.Equal(Animals, IO.File.ReadAllText(second))
             End Sub)
     End Sub
@@ -82,8 +79,7 @@ Public Class TaxonomyFileTests
         Run(Sub()
                 Load(WriteTaxonomy("TAXONOMY:Colours" & vbLf & "Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue" & vbTab & "Brown" & vbTab & "Black" & vbLf & "S:Bat" & vbTab & "1:45"))
                 Dim path As String = IO.Path.Combine(NewFolder(), "Saved.txt")
-                AnswerFile(path)
-                Main.SaveTaxonomyToolStripMenuItem.PerformClick()
+                Save(path)
                 Assert.Equal({"Q:Colour?" & vbTab & "Red" & vbTab & "Green" & vbTab & "Blue" & vbTab & "Brown", "", "S:Bat" & vbTab & "1:4"}, IO.File.ReadAllLines(path).Skip(2))
             End Sub)
     End Sub
