@@ -165,7 +165,7 @@ Public Class EditMatrix
     Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, _
             ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
 
-        Dim J As Integer, I As Integer, QNum As Integer
+        Dim J As Integer, I As Integer, SNum As Integer
         With Form1
             If RadioButton1.Checked Then
                 ' Row under the pointer in content coordinates, e.g. Y 45 with scroll 0 gives row
@@ -190,14 +190,14 @@ Public Class EditMatrix
                     End If
                 End If
             Else
-                QNum = (e.Y + VScrollBar1.Value) \ Lheight
+                SNum = (e.Y + VScrollBar1.Value) \ Lheight
                 I = 4 - (PictureBox1.Width - e.X) \ Cwidth
-                If QNum > 0 And QNum <= .NSs And Qnum1 > 0 Then
+                If SNum > 0 And SNum <= .NSs And Qnum1 > 0 Then
                     If I > 0 And I < 5 Then
                         If e.Button = Windows.Forms.MouseButtons.Right Then
-                            .Matrix(Qnum1, QNum) = .Matrix(Qnum1, QNum) And Not (1 << I)
+                            .Matrix(Qnum1, SNum) = .Matrix(Qnum1, SNum) And Not (1 << I)
                         Else
-                            .Matrix(Qnum1, QNum) = .Matrix(Qnum1, QNum) Or (1 << I)
+                            .Matrix(Qnum1, SNum) = .Matrix(Qnum1, SNum) Or (1 << I)
                         End If
                         PictureBox1.Invalidate()
                         .modified = True
@@ -209,7 +209,7 @@ Public Class EditMatrix
 
     Private Sub PictureBox1_MouseMove(ByVal sender As System.Object, _
             ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-        Dim J As Integer, I As Integer, QNum As Integer
+        Dim J As Integer, I As Integer, SNum As Integer
 
         With Form1
             I = 4 - (PictureBox1.Width - e.X) \ Cwidth
@@ -227,13 +227,13 @@ Public Class EditMatrix
                         End Select
                     End If
                 Else
-                    QNum = (e.Y + VScrollBar1.Value) \ Lheight
-                    If QNum > 0 And QNum <= .NSs And Qnum1 > 0 Then
+                    SNum = (e.Y + VScrollBar1.Value) \ Lheight
+                    If SNum > 0 And SNum <= .NSs And Qnum1 > 0 Then
                         Select Case True
                             Case e.Button = Windows.Forms.MouseButtons.Right
-                                .Matrix(Qnum1, QNum) = .Matrix(Qnum1, QNum) And Not (1 << I)
+                                .Matrix(Qnum1, SNum) = .Matrix(Qnum1, SNum) And Not (1 << I)
                             Case e.Button = Windows.Forms.MouseButtons.Left
-                                .Matrix(Qnum1, QNum) = .Matrix(Qnum1, QNum) Or (1 << I)
+                                .Matrix(Qnum1, SNum) = .Matrix(Qnum1, SNum) Or (1 << I)
                         End Select
                     End If
                 End If
