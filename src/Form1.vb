@@ -188,7 +188,7 @@ Public Class Form1
     End Sub
 
     Private Sub LoadNewTaxonomy(ByVal sender As Object, ByVal e As System.EventArgs) Handles LoadNewTaxonomyToolStripMenuItem.Click
-        Dim lineoftext As String = "", filedname As String = ""
+        Dim lineoftext As String = "", fieldname As String = ""
 
         'Open the dialog box
         OpenFileDialog1.Filter = "Text files (*.txt)|*.txt"
@@ -227,39 +227,39 @@ Public Class Form1
                 'Scan first two characters for field names
                 Do Until streamreader.EndOfStream
                     lineoftext = streamreader.ReadLine        'Read another line
-                    SplitLine(lineoftext, filedname)
+                    SplitLine(lineoftext, fieldname)
 
                     ' Lines are typed by their first tab-separated field, and blank lines or lines
                     ' with other prefixes are skipped.
-                    If filedname.StartsWith("Q:") Then
+                    If fieldname.StartsWith("Q:") Then
                         qindex += 1
-                        Questions(qindex).Text = filedname.Substring(filedname.IndexOf(":") + 1)
+                        Questions(qindex).Text = fieldname.Substring(fieldname.IndexOf(":") + 1)
                         For i As Integer = 1 To 4
                             Questions(qindex).Responses(i) = ""
                         Next i
                         Rnumber = 0
                         While lineoftext.Length > 0
-                            SplitLine(lineoftext, filedname)
+                            SplitLine(lineoftext, fieldname)
                             Rnumber += 1
                             ' Only the first four response fields are stored in Responses.
-                            If Rnumber < 5 Then Questions(qindex).Responses(Rnumber) = filedname
+                            If Rnumber < 5 Then Questions(qindex).Responses(Rnumber) = fieldname
                         End While
                         Questions(qindex).NResponses = Math.Min(Rnumber, 4)
                         Questions(qindex).Valid = 1
-                    ElseIf filedname.StartsWith("S:") Then
+                    ElseIf fieldname.StartsWith("S:") Then
                         lineindex += 1
-                        Species(lineindex).Text = filedname.Substring(filedname.IndexOf(":") + 1)
+                        Species(lineindex).Text = fieldname.Substring(fieldname.IndexOf(":") + 1)
                         'Extract species responses
                         While lineoftext.Length > 0
-                            SplitLine(lineoftext, filedname)
+                            SplitLine(lineoftext, fieldname)
                             ' Val reads the leading digits of a "q:answers" field, so "3:13" gives
                             ' question 3. This reuses qindex, so all Q: lines must come before the
                             ' first S: line, or later questions are numbered after the last
                             ' question a species referred to.
-                            qindex = CInt(Val(filedname))
+                            qindex = CInt(Val(fieldname))
                             ' ExtractByte checks the digits against NResponses, so a question must
                             ' already be loaded for its answers to be kept.
-                            Matrix(qindex, lineindex) = ExtractByte(qindex, filedname)
+                            Matrix(qindex, lineindex) = ExtractByte(qindex, fieldname)
                         End While
                         Species(lineindex).Valid = 1
                     End If
@@ -318,7 +318,7 @@ Public Class Form1
     End Function
 
     Private Sub SaveTaxonomy(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveTaxonomyToolStripMenuItem.Click
-        Dim filedname As String, scopebyte As Integer, index1 As Integer
+        Dim fieldname As String, scopebyte As Integer, index1 As Integer
         'Open the dialog box and select the file
         SaveFileDialog1.FileName = Filename
         SaveFileDialog1.Filter = "Text files (*.txt)|*.txt"
@@ -336,25 +336,25 @@ Public Class Form1
             For i As Integer = 1 To NQs
                 ' Blank questions are still written as a bare "Q:" line, so the question numbers
                 ' used in the S: lines keep their positions on reload.
-                filedname = "Q:" & Questions(i).Text
+                fieldname = "Q:" & Questions(i).Text
                 If Questions(i).NResponses > 0 And Questions(i).Text <> "" Then
                     For j As Integer = 1 To Questions(i).NResponses
-                        filedname &= vbTab & Questions(i).Responses(j)
+                        fieldname &= vbTab & Questions(i).Responses(j)
                     Next j
                 End If
-                streamwriter.WriteLine(filedname)
+                streamwriter.WriteLine(fieldname)
             Next i
             streamwriter.WriteLine("")
             For i As Integer = 1 To NSs
                 ' Species with blank names are skipped. The rest are renumbered on reload, which
                 ' does no harm because the file never refers to species numbers.
                 If Species(i).Text <> "" Then
-                    filedname = "S:" & Species(i).Text
+                    fieldname = "S:" & Species(i).Text
                     For j As Integer = 1 To NQs
                         If (Questions(j).Text <> "" AndAlso Matrix(j, i) > 0) Then
                             ' Str puts a leading space before positive numbers, and Substring(1)
                             ' drops it.
-                            filedname &= vbTab & Str(j).Substring(1) & ":"
+                            fieldname &= vbTab & Str(j).Substring(1) & ":"
                             scopebyte = Matrix(j, i)
                             index1 = 0
                             ' This reverses ExtractByte. Each shift moves the next answer bit into
@@ -363,11 +363,11 @@ Public Class Form1
                             While scopebyte > 1
                                 scopebyte >>= 1
                                 index1 += 1
-                                If scopebyte And 1 Then filedname &= Str(index1).Substring(1)
+                                If scopebyte And 1 Then fieldname &= Str(index1).Substring(1)
                             End While
                         End If
                     Next j
-                    streamwriter.WriteLine(filedname)
+                    streamwriter.WriteLine(fieldname)
                 End If
             Next i
             streamwriter.Close()
