@@ -820,7 +820,6 @@ Public Class Form1
     End Sub
 
     Private Sub RichTextBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RichTextBox1.MouseClick
-        Dim text As String
         With RichTextBox1
             If .Lines.Length = 0 Then Exit Sub
             'Get the line under the mouse position
@@ -831,21 +830,18 @@ Public Class Form1
             .Select(.GetFirstCharIndexFromLine(SelectedLine) + 3, .Lines(SelectedLine).Length - 3)
 
             'Load the files of the selected species, located in Pathname + SelectedSpecies
-            text = SelectedSpecies
-
             'Load the species description into RichTextBox2
-            GetDescription(text)
+            GetDescription(SelectedSpecies)
 
             ' Load the first image of the selected species into PictureBox1
             ImageIndex = 1 : FullSize = False
-            GetImage(text, ImageIndex)
+            GetImage(SelectedSpecies, ImageIndex)
 
             EnablePrevNextButtons()
         End With
     End Sub
 
     Private Sub RichTextBox1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RichTextBox1.SelectionChanged
-        Dim text As String
         With RichTextBox1
             ' Mono raises SelectionChanged on every .Select, even when the selection stays the same.
             ' As on Windows, only a change of selection is handled.
@@ -858,14 +854,12 @@ Public Class Form1
                 .Select(.GetFirstCharIndexFromLine(SelectedLine) + 3, .Lines(SelectedLine).Length - 3)
 
                 'Load the files of the selected species, located in Pathname + SelectedSpecies
-                text = SelectedSpecies
-
                 'Load the species description into RichTextBox2
-                GetDescription(text)
+                GetDescription(SelectedSpecies)
 
                 ' Load the first image of the selected species into PictureBox1
                 ImageIndex = 1 : FullSize = False
-                GetImage(text, ImageIndex)
+                GetImage(SelectedSpecies, ImageIndex)
 
                 EnablePrevNextButtons()
             Catch ex As Exception
