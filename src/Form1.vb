@@ -554,10 +554,10 @@ Public Class Form1
                 ' The labels are rewritten for each valid question with the best values so far, so
                 ' they end up showing the question finally chosen.
                 If nspcs > 0 Then
-                    Label6.Text = "Scope:" & CInt(Str(100 * maxtally / nspcs)) & " %"
+                    Label6.Text = "Scope:" & CInt(100 * maxtally / nspcs) & " %"
                     ' Relevance is rs as a percentage of nspcs squared. 100% means every matching
                     ' species has a recorded answer and the answers cancel out.
-                    Label7.Text = "Relevance:" & CInt(Str(100 * tally / nspcs / nspcs)) & " %"
+                    Label7.Text = "Relevance:" & CInt(100 * tally / nspcs / nspcs) & " %"
                 Else : Label6.Text = "" : Label7.Text = ""
                 End If
             End If
