@@ -3,11 +3,6 @@ Public Class Form1
 
     'Lists of questions and their possible answers
     Public Class Question
-        ''' <summary>
-        ''' Valid in both classes is a stack of flags. Bit 0 is the current state and each older
-        ''' level sits one bit higher. A push is a left shift that copies bit 0, and a pop is a
-        ''' right shift. Only the newest 32 levels fit in an Integer.
-        ''' </summary>
         Public Text As String
         ''' <summary>
         ''' Responses(1) to Responses(4) hold the answers, and index 0 is unused.
@@ -15,6 +10,11 @@ Public Class Form1
         Public Responses(4) As String
         Public NResponses As Integer
         'Boolean flags for which questions and species are currently active
+        ''' <summary>
+        ''' Valid in both classes is a stack of flags. Bit 0 is the current state and each older
+        ''' level sits one bit higher. A push is a left shift that copies bit 0, and a pop is a
+        ''' right shift. Only the newest 32 levels fit in an Integer.
+        ''' </summary>
         Public Valid As Integer
     End Class
     Public Class Specie
